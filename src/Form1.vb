@@ -47,7 +47,7 @@ Public Class Form1
         Next
         'End command-line handling.
 
-        LicenseRenamer.Init("")
+        LicenseRenamer.Init(Opt)
 
 
     End Sub
