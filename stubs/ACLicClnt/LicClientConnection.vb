@@ -7,14 +7,13 @@ Namespace Kofax.ASBU.ACLicClnt
         Implements IDisposable
 
         Public Property MaxRetries As Integer
-        Private ServerName As String = Environment.MachineName
-        Private IsExplicitServer As Boolean
+        ' The explicit server's name; Nothing for this machine's server.
+        Private ServerName As String
         ' The connected server's file; Nothing before Init and after Dispose.
         Private ServerFile As String
 
         Public Sub SetExplicitServerName(ByVal Name As String)
             ServerName = Name
-            IsExplicitServer = True
         End Sub
 
         ''' <summary>
@@ -22,9 +21,9 @@ Namespace Kofax.ASBU.ACLicClnt
         ''' server must have one, or the connection fails with error 7007.
         ''' </summary>
         Public Sub Init()
-            Dim FileName As String = Path.Combine(Path.GetDirectoryName(GetType(LicClientConnection).Assembly.Location), ServerName & ".licnames")
+            Dim FileName As String = Path.Combine(Path.GetDirectoryName(GetType(LicClientConnection).Assembly.Location), If(ServerName, Environment.MachineName) & ".licnames")
             If Not File.Exists(FileName) Then
-                If IsExplicitServer Then Throw New Exception("Error 7007: the license server " & ServerName & " could not be found.")
+                If ServerName IsNot Nothing Then Throw New Exception("Error 7007: the license server " & ServerName & " could not be found.")
                 File.WriteAllText(FileName, "")
             End If
             ServerFile = FileName
