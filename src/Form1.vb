@@ -1,7 +1,7 @@
 Public Class Form1
     Dim LastKeyPresses As List(Of Integer)
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        LicenseRenamer.LicCon.Dispose()
+        If Not LicenseRenamer.LicCon Is Nothing Then LicenseRenamer.LicCon.Dispose()
     End Sub
     Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         ' KeyPreview lets the form see keys pressed in any control. Once the sequence completes,

@@ -15,5 +15,7 @@ Public Class MyApplicationTests
         Dim Handler As MethodInfo = App.GetType().GetMethod("MyResolveEventHandler", BindingFlags.Instance Or BindingFlags.NonPublic)
         Dim Loaded As Assembly = CType(Handler.Invoke(App, New Object() {Nothing, New ResolveEventArgs("ACLicClnt, Version=1.0.0.0, Culture=neutral, PublicKeyToken=null")}), Assembly)
         Assert.Equal(Path.Combine(Folder, "ACLicClnt.dll"), Loaded.Location)
+        ' An assembly that is not in the folder, such as a satellite resource, is left to the runtime.
+        Assert.Null(Handler.Invoke(App, New Object() {Nothing, New ResolveEventArgs("KofaxLicenseNameFix.resources, Version=1.0.0.0, Culture=de")}))
     End Sub
 End Class

@@ -4,7 +4,7 @@ Namespace My
 Partial Class MyApplication
     ''' <summary>
     ''' Loads an unresolved assembly from the folder in the registry EXEPath, e.g. "ACLicClnt,
-    ''' Version=..." becomes ACLicClnt.dll there.
+    ''' Version=..." becomes ACLicClnt.dll there. Returns Nothing when that file is not there.
     ''' </summary>
     Private Function MyResolveEventHandler(sender As Object, args As System.ResolveEventArgs) As System.Reflection.Assembly
         Dim AssemblyName As String = args.Name
@@ -19,6 +19,7 @@ Partial Class MyApplication
                 APLookup.Dispose()
             End If
         End Try
+        If Not System.IO.File.Exists(DLLName) Then Return Nothing
         Return Reflection.Assembly.LoadFile(DLLName)
     End Function
     Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
@@ -35,6 +36,7 @@ Partial Class MyApplication
             ' A missing key, missing value or unparsable version all end in the Catch; cancelling
             ' stops the app before the form opens.
             DecVersion = Decimal.Parse(KCVersionKey.GetValue("CurrentVersion").ToString())
+            KCVersionKey.Dispose()
         Catch
             MessageBox.Show("This utility must be run from a system with Kofax Capture installed.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ShowError = True
