@@ -1,5 +1,4 @@
 Public Class Form1
-    Dim LastKeyPresses As List(Of Integer)
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not LicenseRenamer.LicCon Is Nothing Then LicenseRenamer.LicCon.Dispose()
     End Sub
@@ -18,7 +17,6 @@ Public Class Form1
         End If
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ShowHelp As Boolean
         Dim Help As String
         Dim Opt, CommandOption As String
         Dim i As Integer
@@ -27,9 +25,7 @@ Public Class Form1
         Me.Height = 87
         'The two options this takes are /server or /s for passing the server's name.
         Opt = "" 'The server name
-        ShowHelp = False ' Whether to show a message box with help instead of running as a GUI.
         CommandOption = "" 'The current command passed
-        Help = ""
         Help = "/s <machinename> or /server <machinename> - Selects a server (already in ACConfig) to display. (Same as ACLicUtl.exe /s)" & vbCrLf
         Help = Help & "/? - This message." & vbCrLf
         ' Index 0 is the program path and matches no option.
